@@ -27,7 +27,7 @@ Partial Class frmPrintOut
         Me.Label1 = New System.Windows.Forms.Label
         Me.btn損益分岐点図印刷 = New System.Windows.Forms.Button
         Me.PrintDocument1 = New System.Drawing.Printing.PrintDocument
-        Me.PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog
+        Me.PrintPreviewDialog1 = New PrintPreviewDialog
         Me.btnプリンタ設定 = New System.Windows.Forms.Button
         Me.btn閉じる = New System.Windows.Forms.Button
         Me.txtタイトル = New System.Windows.Forms.TextBox
@@ -36,7 +36,7 @@ Partial Class frmPrintOut
         Me.txtコメント = New System.Windows.Forms.TextBox
         Me.btn損益構成図印刷 = New System.Windows.Forms.Button
         Me.PrintDocument2 = New System.Drawing.Printing.PrintDocument
-        Me.PrintPreviewDialog2 = New System.Windows.Forms.PrintPreviewDialog
+        Me.PrintPreviewDialog2 = New PrintPreviewDialog
         Me.SuspendLayout()
         '
         'Label1

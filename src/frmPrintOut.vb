@@ -146,7 +146,6 @@ Public Class frmPrintOut
             Y2 = Convert.ToInt32(gTop + gYMax)
             gr.DrawString(損益分岐点分析フォーム.Uc人件費.txt実績.Text, Font, Brushes.Black, X2, Y2)
         End If
-        gr.Dispose()
 
 
     End Sub
@@ -167,11 +166,9 @@ Public Class frmPrintOut
         PrintDialog1.ShowHelp = True
         If PrintDialog1.ShowDialog = DialogResult.OK Then
             Dim obj As Type
-            ' Type.GetTypeFromProgID returns Nothing when the WScript.Network ProgID is not
-            ' registered.
-            obj = Type.GetTypeFromProgID("WScript.Network")
             Dim target As Object
-            target = Activator.CreateInstance(obj)
+            target = CreateObject("WScript.Network")
+            obj = target.GetType()
             ' SetDefaultPrinter changes the Windows default printer for the user, so other
             ' applications see the change too.
             obj.InvokeMember("SetDefaultPrinter", BindingFlags.InvokeMethod, Nothing, target, New Object() {PrintDialog1.PrinterSettings.PrinterName})
@@ -564,7 +561,6 @@ Public Class frmPrintOut
 
             End If
         End If
-        gr.Dispose()
     End Sub
 
 
