@@ -137,8 +137,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ActualRules()
         Dim f As 損益分岐点分析フォーム = Fresh()
-        TypeIn({f.Uc患者数, f.Uc技術料, f.Uc薬剤料, f.Uc他売上, f.Uc変動費, f.Uc人件費, f.Uc他固定費, f.Uc営業日数},
-               "300", "1500", "1500", "200", "1200", "2000", "1000", "30")
+        TypeActuals("300", "1500", "1500", "200", "1200", "2000", "1000", "30")
         Assert.Equal("5", f.Uc技術料単価.txt実績.Text)
         Assert.Equal("10", f.Uc売上単価.txt実績.Text)
         Assert.Equal("3,200", f.Uc売上高計.txt実績.Text)

@@ -47,8 +47,7 @@ Public Class PrintWindowTests
     <Fact>
     Public Sub ProfitStructurePreviewDrawsTheSalesBar()
         Dim f As 損益分岐点分析フォーム = Fresh()
-        TypeIn({f.Uc患者数, f.Uc技術料, f.Uc薬剤料, f.Uc他売上, f.Uc変動費, f.Uc人件費, f.Uc他固定費},
-               "300", "1500", "1500", "200", "1200", "500", "300")
+        TypeActuals("300", "1500", "1500", "200", "1200", "500", "300")
         Dim p As frmPrintOut = MyProject.Forms.frmPrintOut
         Answer(Sub() f.btn印刷へ.PerformClick(),
                Sub(window) p.btn損益構成図印刷.PerformClick(),

@@ -28,11 +28,15 @@ Module Ui
         Next
     End Sub
 
-    ''' <summary>The issue's figures: count, 技術料, 薬剤料, 他売上高, 変動費, 人件費, 他固定費, 営業日数.</summary>
-    Sub TypeExample()
+    ''' <summary>Types the actuals in this order: count, 技術料, 薬剤料, 他売上高, 変動費, 人件費, 他固定費, 営業日数.</summary>
+    Sub TypeActuals(ByVal ParamArray figures() As String)
         Dim f As 損益分岐点分析フォーム = MainWindow()
-        TypeIn({f.Uc患者数, f.Uc技術料, f.Uc薬剤料, f.Uc他売上, f.Uc変動費, f.Uc人件費, f.Uc他固定費, f.Uc営業日数},
-             "615", "1168440", "1633060", "12686", "1457431", "1304961", "688415", "20")
+        TypeIn({f.Uc患者数, f.Uc技術料, f.Uc薬剤料, f.Uc他売上, f.Uc変動費, f.Uc人件費, f.Uc他固定費, f.Uc営業日数}, figures)
+    End Sub
+
+    ''' <summary>The figures of the issue's example, an operating loss.</summary>
+    Sub TypeExample()
+        TypeActuals("615", "1168440", "1633060", "12686", "1457431", "1304961", "688415", "20")
     End Sub
 
     Sub Press(ByVal target As Control, ByVal key As Keys)
