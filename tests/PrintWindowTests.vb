@@ -31,8 +31,7 @@ Public Class PrintWindowTests
                Sub(preview)
                    Assert.Same(p.PrintDocument1, p.PrintPreviewDialog1.Document)
                    Dim bar As ToolBar = preview.Controls.OfType(Of ToolBar)().Single()
-                   GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-                       Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(0))})
+                   Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(bar.Buttons(0)))
                End Sub)
         Dim waited As Integer = 0
         Do While printed() = before AndAlso waited < 30000

@@ -40,7 +40,12 @@ Module Ui
     End Sub
 
     Sub Press(ByVal target As Control, ByVal key As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {New KeyEventArgs(key)})
+        Raise(target, "OnKeyDown", New KeyEventArgs(key))
+    End Sub
+
+    ''' <summary>Calls the control's own protected On… method, as its window would.</summary>
+    Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})
     End Sub
 
     ''' <summary>
