@@ -62,7 +62,7 @@ Public Class 損益分岐点分析フォーム
         Uc技術料単価.txt実績.ReadOnly = True
         Uc技術料単価.txt予算.ReadOnly = True
         Uc薬剤料単価.txt実績.ReadOnly = True
-        Uc薬剤料単価.txt実績.ReadOnly = True
+        Uc薬剤料単価.txt予算.ReadOnly = True
         Uc売上単価.txt実績.ReadOnly = True
         Uc売上単価.txt予算.ReadOnly = True
         Uc売上高.txt実績.ReadOnly = True
@@ -175,45 +175,44 @@ Public Class 損益分岐点分析フォーム
     Private Sub 予算計算()
         Try
             ' Every budget amount is derived from the budget unit prices times the budget count.
-            ' The ratios divide by the matching actual figure, so a zero actual throws and leaves
-            ' the remaining budget fields unchanged. "#.0%" multiplies by 100, so 1.05 shows as
-            ' 105.0%.
+            ' The ratios divide by the matching actual figure, so a zero actual keeps that ratio's
+            ' old text. "#.0%" multiplies by 100, so 1.05 shows as 105.0%.
             If CDec(Uc患者数.txt予算.Text) <> 0 And Uc患者数.txt予算.Text <> "" Then
                 Uc技術料.txt予算.Text = (CDec(Uc技術料単価.txt予算.Text) * CDec(Uc患者数.txt予算.Text)).ToString("#,##0")
-                Uc技術料.txtPersent.Text = (CDec(Uc技術料.txt予算.Text) / CDec(Uc技術料.txt実績.Text)).ToString("#.0%")
+                If CDec(Uc技術料.txt実績.Text) <> 0 Then Uc技術料.txtPersent.Text = (CDec(Uc技術料.txt予算.Text) / CDec(Uc技術料.txt実績.Text)).ToString("#.0%")
                 Uc技術料.txt差額.Text = (CDec(Uc技術料.txt予算.Text) - CDec(Uc技術料.txt実績.Text)).ToString("#,##0")
 
                 Uc薬剤料.txt予算.Text = (CDec(Uc薬剤料単価.txt予算.Text) * CDec(Uc患者数.txt予算.Text)).ToString("#,##0")
-                Uc薬剤料.txtPersent.Text = (CDec(Uc薬剤料.txt予算.Text) / CDec(Uc薬剤料.txt実績.Text)).ToString("#.0%")
+                If CDec(Uc薬剤料.txt実績.Text) <> 0 Then Uc薬剤料.txtPersent.Text = (CDec(Uc薬剤料.txt予算.Text) / CDec(Uc薬剤料.txt実績.Text)).ToString("#.0%")
                 Uc薬剤料.txt差額.Text = (CDec(Uc薬剤料.txt予算.Text) - CDec(Uc薬剤料.txt実績.Text)).ToString("#,##0")
 
                 Uc売上単価.txt予算.Text = CStr(CDec(Uc技術料単価.txt予算.Text) + CDec(Uc薬剤料単価.txt予算.Text))
-                Uc売上単価.txtPersent.Text = (CDec(Uc売上単価.txt予算.Text) / CDec(Uc売上単価.txt実績.Text)).ToString("#.0%")
+                If CDec(Uc売上単価.txt実績.Text) <> 0 Then Uc売上単価.txtPersent.Text = (CDec(Uc売上単価.txt予算.Text) / CDec(Uc売上単価.txt実績.Text)).ToString("#.0%")
                 Uc売上単価.txt差額.Text = (CDec(Uc売上単価.txt予算.Text) - CDec(Uc売上単価.txt実績.Text)).ToString("#,##0")
 
                 Uc売上高.txt予算.Text = (CDec(Uc技術料.txt予算.Text) + CDec(Uc薬剤料.txt予算.Text)).ToString("#,##0")
-                Uc売上高.txtPersent.Text = (CDec(Uc売上高.txt予算.Text) / CDec(Uc売上高.txt実績.Text)).ToString("#.0%")
+                If CDec(Uc売上高.txt実績.Text) <> 0 Then Uc売上高.txtPersent.Text = (CDec(Uc売上高.txt予算.Text) / CDec(Uc売上高.txt実績.Text)).ToString("#.0%")
                 Uc売上高.txt差額.Text = (CDec(Uc売上高.txt予算.Text) - CDec(Uc売上高.txt実績.Text)).ToString("#,##0")
 
                 Uc売上高計.txt予算.Text = (CDec(Uc売上高.txt予算.Text) + CDec(Uc他売上.txt予算.Text)).ToString("#,##0")
-                Uc売上高計.txtPersent.Text = (CDec(Uc売上高計.txt予算.Text) / CDec(Uc売上高計.txt実績.Text)).ToString("#.0%")
+                If CDec(Uc売上高計.txt実績.Text) <> 0 Then Uc売上高計.txtPersent.Text = (CDec(Uc売上高計.txt予算.Text) / CDec(Uc売上高計.txt実績.Text)).ToString("#.0%")
                 Uc売上高計.txt差額.Text = (CDec(Uc売上高計.txt予算.Text) - CDec(Uc売上高計.txt実績.Text)).ToString("#,##0")
 
                 ' This is the inverse of the actual margin rate: drug fees of 1,000 at a rate of
                 ' 10 give a variable cost of 900.
                 Uc変動費.txt予算.Text = (CDec(Uc薬剤料.txt予算.Text) * (1 - (CDec(Uc薬価差益率.txt予算.Text) / 100))).ToString("#,##0")
 
-                Uc変動費.txtPersent.Text = (CDec(Uc変動費.txt予算.Text) / CDec(Uc変動費.txt実績.Text)).ToString("#.0%")
+                If CDec(Uc変動費.txt実績.Text) <> 0 Then Uc変動費.txtPersent.Text = (CDec(Uc変動費.txt予算.Text) / CDec(Uc変動費.txt実績.Text)).ToString("#.0%")
                 Uc変動費.txt差額.Text = (CDec(Uc変動費.txt予算.Text) - CDec(Uc変動費.txt実績.Text)).ToString("#,##0")
 
                 Uc営業利益.txt予算.Text = (CDec(Uc売上高計.txt予算.Text) - CDec(Uc変動費.txt予算.Text) - CDec(Uc人件費.txt予算.Text) - CDec(Uc他固定費.txt予算.Text)).ToString("#,##0")
-                Uc営業利益.txtPersent.Text = (CDec(Uc営業利益.txt予算.Text) / CDec(Uc営業利益.txt実績.Text)).ToString("#.0%")
+                If CDec(Uc営業利益.txt実績.Text) <> 0 Then Uc営業利益.txtPersent.Text = (CDec(Uc営業利益.txt予算.Text) / CDec(Uc営業利益.txt実績.Text)).ToString("#.0%")
                 Uc営業利益.txt差額.Text = (CDec(Uc営業利益.txt予算.Text) - CDec(Uc営業利益.txt実績.Text)).ToString("#,##0")
                 ' The per-day count is skipped when the number of days is zero, which avoids a
                 ' division by zero.
                 If CDec(Uc営業日数.txt予算.Text) <> 0 Then
                     Uc当り数.txt予算.Text = (CDec(Uc患者数.txt予算.Text) / CDec(Uc営業日数.txt予算.Text)).ToString("#,##0.0")
-                    Uc当り数.txtPersent.Text = (CDec(Uc当り数.txt予算.Text) / CDec(Uc当り数.txt実績.Text)).ToString("#.0%")
+                    If CDec(Uc当り数.txt実績.Text) <> 0 Then Uc当り数.txtPersent.Text = (CDec(Uc当り数.txt予算.Text) / CDec(Uc当り数.txt実績.Text)).ToString("#.0%")
                     Uc当り数.txt差額.Text = (CDec(Uc当り数.txt予算.Text) - CDec(Uc当り数.txt実績.Text)).ToString("#,##0.0")
 
 
@@ -413,11 +412,15 @@ Public Class 損益分岐点分析フォーム
         Catch ex As Exception
 
         End Try
-        ' These lines run outside the Try, so text that CDec cannot read raises here. The scale
-        ' control runs from 10 to 500 and defaults to 200. At 200 the axis spans twice the actual
-        ' total sales, so the actual sales line falls at mid-chart.
-        gYMax = CDec(Uc売上高計.txt実績.Text) * nudグラフ尺度.Value / 100
-        gXMax = CDec(Uc患者数.txt実績.Text) * nudグラフ尺度.Value / 100
+        ' The scale control runs from 10 to 500 and defaults to 200. At 200 the axis spans twice
+        ' the actual total sales, so the actual sales line falls at mid-chart. A box that is being
+        ' retyped may be empty; its span then keeps the last value.
+        Try
+            gYMax = CDec(Uc売上高計.txt実績.Text) * nudグラフ尺度.Value / 100
+            gXMax = CDec(Uc患者数.txt実績.Text) * nudグラフ尺度.Value / 100
+        Catch ex As Exception
+
+        End Try
     End Sub
     Public Sub グラフ基準線作成()
         ' The PictureBox does not keep what is drawn here. Anything that repaints it erases the
@@ -434,79 +437,88 @@ Public Class 損益分岐点分析フォーム
 
         ' Both spans stay zero until 損益分岐点図作成 has run, so on Load only the frame and background
         ' are drawn.
-        If gYMax <> 0 And gXMax <> 0 Then
-            Dim myPen As Pen = New Pen(Color.Blue)
-            Dim mypen2 As Pen = New Pen(Color.DeepPink)
-            Dim mypen3 As Pen = New Pen(Color.BlueViolet, 2)
-            Dim mydashPen As Pen = New Pen(Color.Gray)
-            mydashPen.DashStyle = Drawing2D.DashStyle.Dash
-            Dim my予算Pen As Pen = New Pen(Color.DeepPink)
-            my予算Pen.DashStyle = Drawing2D.DashStyle.Dash
-            Dim myFont As System.Drawing.Font = New System.Drawing.Font("MS UI Gothic", 8)
-            Dim X0, Y0, X1, Y1 As Integer
-            Dim s As Decimal
-            Dim t As Decimal
+        Try
+            If gYMax <> 0 And gXMax <> 0 Then
+                Dim myPen As Pen = New Pen(Color.Blue)
+                Dim mypen2 As Pen = New Pen(Color.DeepPink)
+                Dim mypen3 As Pen = New Pen(Color.BlueViolet, 2)
+                Dim mydashPen As Pen = New Pen(Color.Gray)
+                mydashPen.DashStyle = Drawing2D.DashStyle.Dash
+                Dim my予算Pen As Pen = New Pen(Color.DeepPink)
+                my予算Pen.DashStyle = Drawing2D.DashStyle.Dash
+                Dim myFont As System.Drawing.Font = New System.Drawing.Font("MS UI Gothic", 8)
+                Dim X0, Y0, X1, Y1 As Integer
+                Dim s As Decimal
+                Dim t As Decimal
 
-            '予算線
-            X0 = gLeft
-            ' A value equal to gYMax lands at the top edge (0), and zero lands on the bottom row
-            ' of the frame.
-            Y0 = row - CDec(Uc他売上.txt予算.Text) / gYMax * row
-            X1 = gLeft + column - CDec(Uc他売上.txt予算.Text) / gYMax * row
-            Y1 = 0
-            g.DrawLine(mypen2, X0, Y0, X1, Y1)   '他売上
+                '予算線
+                X0 = gLeft
+                ' A value equal to gYMax lands at the top edge (0), and zero lands on the bottom row
+                ' of the frame.
+                Y0 = row - CDec(Uc他売上.txt予算.Text) / gYMax * row
+                X1 = gLeft + column - CDec(Uc他売上.txt予算.Text) / gYMax * row
+                Y1 = 0
+                g.DrawLine(mypen2, X0, Y0, X1, Y1)   '他売上
 
-            X0 = gLeft
-            Y0 = row - ((CDec(Uc人件費.txt予算.Text) + CDec(Uc他固定費.txt予算.Text)) / gYMax * row)
-            X1 = gLeft + column
-            Y1 = Y0
-            g.DrawLine(mypen2, X0, Y0, X1, Y1)   '固定費
+                X0 = gLeft
+                Y0 = row - ((CDec(Uc人件費.txt予算.Text) + CDec(Uc他固定費.txt予算.Text)) / gYMax * row)
+                X1 = gLeft + column
+                Y1 = Y0
+                g.DrawLine(mypen2, X0, Y0, X1, Y1)   '固定費
 
-            X0 = gLeft
-            Y0 = row - ((CDec(Uc人件費.txt予算.Text) + CDec(Uc他固定費.txt予算.Text)) / gYMax * row)
-            X1 = gLeft + column
-            ' Y1 = Y0 - s * column treats one horizontal pixel as one vertical pixel of money.
-            ' That holds while the picture box is square: 430 × 430 gives 409 for both column and
-            ' row.
-            s = CDec(Uc変動費.txt予算.Text) / CDec(Uc売上高.txt予算.Text)
-            Y1 = Y0 - s * column
-            g.DrawLine(mypen2, X0, Y0, X1, Y1)   '変動費
+                X0 = gLeft
+                Y0 = row - ((CDec(Uc人件費.txt予算.Text) + CDec(Uc他固定費.txt予算.Text)) / gYMax * row)
+                X1 = gLeft + column
+                ' Y1 = Y0 - s * column treats one horizontal pixel as one vertical pixel of money.
+                ' That holds while the picture box is square: 430 × 430 gives 409 for both column and
+                ' row.
+                s = If(CDec(Uc売上高.txt予算.Text) = 0, 0, CDec(Uc変動費.txt予算.Text) / CDec(Uc売上高.txt予算.Text))
+                Y1 = Y0 - s * column
+                g.DrawLine(mypen2, X0, Y0, X1, Y1)   '変動費
 
-            X0 = gLeft + CDec(Uc売上高計.txt予算.Text) / gYMax * column
-            Y0 = 0
-            X1 = X0
-            Y1 = row
-            g.DrawLine(my予算Pen, X0, Y0, X1, Y1)   '売上高計
-            g.DrawString("予算", myFont, Brushes.Red, X1 - 12, Y1 + 2)   '売上高計
+                X0 = gLeft + CDec(Uc売上高計.txt予算.Text) / gYMax * column
+                Y0 = 0
+                X1 = X0
+                Y1 = row
+                g.DrawLine(my予算Pen, X0, Y0, X1, Y1)   '売上高計
+                g.DrawString("予算", myFont, Brushes.Red, X1 - 12, Y1 + 2)   '売上高計
 
-            '実績線（青）
-            X0 = gLeft
-            Y0 = row - CDec(Uc他売上.txt実績.Text) / gYMax * row
-            X1 = gLeft + column - CDec(Uc他売上.txt実績.Text) / gYMax * row
-            Y1 = 0
-            g.DrawLine(mypen3, X0, Y0, X1, Y1)   '他売上
+                '実績線（青）
+                X0 = gLeft
+                Y0 = row - CDec(Uc他売上.txt実績.Text) / gYMax * row
+                X1 = gLeft + column - CDec(Uc他売上.txt実績.Text) / gYMax * row
+                Y1 = 0
+                g.DrawLine(mypen3, X0, Y0, X1, Y1)   '他売上
 
-            X0 = gLeft
-            Y0 = row - ((CDec(Uc人件費.txt実績.Text) + CDec(Uc他固定費.txt実績.Text)) / gYMax * row)
-            X1 = gLeft + column
-            Y1 = Y0
-            g.DrawLine(myPen, X0, Y0, X1, Y1)   '固定費
+                X0 = gLeft
+                Y0 = row - ((CDec(Uc人件費.txt実績.Text) + CDec(Uc他固定費.txt実績.Text)) / gYMax * row)
+                X1 = gLeft + column
+                Y1 = Y0
+                g.DrawLine(myPen, X0, Y0, X1, Y1)   '固定費
 
-            X0 = gLeft
-            Y0 = row - ((CDec(Uc人件費.txt実績.Text) + CDec(Uc他固定費.txt実績.Text)) / gYMax * row)
-            X1 = gLeft + column
-            t = CDec(Uc変動費.txt実績.Text) / CDec(Uc売上高.txt実績.Text)
-            Y1 = Y0 - t * column
-            g.DrawLine(myPen, X0, Y0, X1, Y1)   '変動費
+                X0 = gLeft
+                Y0 = row - ((CDec(Uc人件費.txt実績.Text) + CDec(Uc他固定費.txt実績.Text)) / gYMax * row)
+                X1 = gLeft + column
+                t = If(CDec(Uc売上高.txt実績.Text) = 0, 0, CDec(Uc変動費.txt実績.Text) / CDec(Uc売上高.txt実績.Text))
+                Y1 = Y0 - t * column
+                g.DrawLine(myPen, X0, Y0, X1, Y1)   '変動費
 
-            X0 = gLeft + CDec(Uc売上高計.txt実績.Text) / gYMax * column
-            Y0 = 0
-            X1 = X0
-            Y1 = row - 10
-            g.DrawLine(mydashPen, X0, Y0, X1, Y1)   '売上高計
-            g.DrawString("実績", myFont, Brushes.Black, X1 - 12, Y1)   '売上高計
+                X0 = gLeft + CDec(Uc売上高計.txt実績.Text) / gYMax * column
+                Y0 = 0
+                X1 = X0
+                Y1 = row - 10
+                g.DrawLine(mydashPen, X0, Y0, X1, Y1)   '売上高計
+                g.DrawString("実績", myFont, Brushes.Black, X1 - 12, Y1)   '売上高計
+                myPen.Dispose()
+                mypen2.Dispose()
+                mypen3.Dispose()
+                mydashPen.Dispose()
+                my予算Pen.Dispose()
+                myFont.Dispose()
+            End If
+        Catch ex As Exception
 
-        End If
+        End Try
         g.Dispose()
 
     End Sub

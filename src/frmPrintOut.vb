@@ -94,9 +94,9 @@ Public Class frmPrintOut
             X1 = gLeft
             Y1 = Convert.ToInt32(PlotHeight - ((CDec(損益分岐点分析フォーム.Uc人件費.txt予算.Text) + CDec(損益分岐点分析フォーム.Uc他固定費.txt予算.Text)) / gYMax * PlotHeight) + gTop)
             X2 = gLeft + PlotWidth
-            ' Decimal division throws DivideByZeroException when budget sales is 0; the gYMax
-            ' check above does not cover this divisor.
-            dc = CDec(損益分岐点分析フォーム.Uc変動費.txt予算.Text) / CDec(損益分岐点分析フォーム.Uc売上高.txt予算.Text)
+            ' With no budget sales the ratio is taken as 0; the gYMax check above does not cover
+            ' this divisor.
+            dc = If(CDec(損益分岐点分析フォーム.Uc売上高.txt予算.Text) = 0, 0, CDec(損益分岐点分析フォーム.Uc変動費.txt予算.Text) / CDec(損益分岐点分析フォーム.Uc売上高.txt予算.Text))
             ' The cost line rises by dc of the plot width across the frame, so its slope against
             ' the 45° sales line is the variable-cost ratio. 6,000,000 / 10,000,000 gives dc = 0.6
             ' and a rise of about 1139 units.
@@ -129,7 +129,7 @@ Public Class frmPrintOut
             X1 = gLeft
             Y1 = Convert.ToInt32(PlotHeight - ((CDec(損益分岐点分析フォーム.Uc人件費.txt実績.Text) + CDec(損益分岐点分析フォーム.Uc他固定費.txt実績.Text)) / gYMax * PlotHeight) + gTop)
             X2 = gLeft + PlotWidth
-            dc = CDec(損益分岐点分析フォーム.Uc変動費.txt実績.Text) / CDec(損益分岐点分析フォーム.Uc売上高.txt実績.Text)
+            dc = If(CDec(損益分岐点分析フォーム.Uc売上高.txt実績.Text) = 0, 0, CDec(損益分岐点分析フォーム.Uc変動費.txt実績.Text) / CDec(損益分岐点分析フォーム.Uc売上高.txt実績.Text))
             Y2 = Convert.ToInt32(Y1 - (dc * PlotWidth))
             gr.DrawLine(実績ペン, X1, Y1, X2, Y2)
             gr.DrawString("実績変動費", Font, Brushes.Black, X2 - 80, Y2 - 50)
@@ -143,8 +143,16 @@ Public Class frmPrintOut
 
             'Ｘ軸
             X2 = gLeft
-            Y2 = Convert.ToInt32(gTop + gYMax)
+            Y2 = gTop + PlotHeight
             gr.DrawString(損益分岐点分析フォーム.Uc人件費.txt実績.Text, Font, Brushes.Black, X2, Y2)
+            塗りペン.Dispose()
+            実績ペン.Dispose()
+            予算ペン.Dispose()
+            売上高.Dispose()
+            線ペン.Dispose()
+            線ペン2.Dispose()
+            Font.Dispose()
+            Font2.Dispose()
         End If
 
 
@@ -401,6 +409,7 @@ Public Class frmPrintOut
             ' The budget section starts below the actual one. With y = 300 and X = 1500 it begins
             ' at 2250, and its headings at 2100.
             y = y + (y + X + 150)
+            X = 1500
 
             If CDec(損益分岐点分析フォーム.Uc営業利益.txt予算.Text) < 0 Then
                 d2 = CDec(損益分岐点分析フォーム.Uc売上高計.txt予算.Text) / (CDec(損益分岐点分析フォーム.Uc売上高計.txt予算.Text) + (Math.Abs(CDec(損益分岐点分析フォーム.Uc営業利益.txt予算.Text))))

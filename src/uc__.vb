@@ -41,7 +41,7 @@ Public Class uc項目
             If (txt実績.Text <> "" And CDec(txt実績.Text) <> 0) Then
                 ' Setting Text fires TextChanged again, which resets the budget to the actual and
                 ' the offset to zero. The ratio and difference below then use that reset budget.
-                txt実績.Text = CDec(txt実績.Text).ToString("#,##0")
+                txt実績.Text = CDec(txt実績.Text).ToString(If(txt項目.Text = "薬価差益率", "#,##0.0", "#,##0"))
                 txtPersent.Text = (CDec(txt予算.Text) / CDec(txt実績.Text)).ToString("0.0%")
                 txt差額.Text = (CDec(txt予算.Text) - CDec(txt実績.Text)).ToString("#,##0")
                 If CDec(txt予算.Text) = 0 Then

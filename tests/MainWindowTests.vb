@@ -99,6 +99,11 @@ Public Class MainWindowTests
         f.nudグラフ尺度.Value = 400
         Assert.True(ChartHas(Color.Blue, 40, CInt(row - 1993376D / 11256744D * row)))
         Assert.False(ChartHas(Color.Blue, 40, at200))
+        ' A count being retyped, the scale turned: the chart keeps its spans.
+        f.Uc患者数.txt実績.Focus()
+        f.Uc患者数.txt実績.Text = ""
+        f.nudグラフ尺度.Value = 200
+        Assert.True(ChartHas(Color.Blue, 40, at200))
     End Sub
 
     <Fact>
@@ -169,6 +174,15 @@ Public Class MainWindowTests
         ' No budget days: the budget per-day count keeps its figure.
         f.Uc営業日数.nud予算.Value = -20
         Assert.Equal("30.8", f.Uc当り数.txt予算.Text)
+        ' Passing through the margin's actual box keeps its decimal, and so the budget's offset.
+        f.Uc薬価差益率.txt実績.Focus()
+        f.SelectNextControl(f.ActiveControl, True, True, True, True)
+        Assert.Equal("10.8", f.Uc薬価差益率.txt実績.Text)
+        Assert.Equal("11.8", f.Uc薬価差益率.txt予算.Text)
+        ' No actual variable costs: that ratio can't be taken, the budget profit still is.
+        TypeIn({f.Uc変動費}, "0")
+        f.Uc人件費.nud予算.Value = 100000
+        Assert.Equal("720,635", f.Uc営業利益.txt予算.Text)
     End Sub
 
     <Fact>

@@ -41,6 +41,10 @@ Public Class PrintWindowTests
         Assert.True(printed() > before, "no PDF from the printer")
         ' The actual fixed costs, 1,993,376 on an axis of 5,628,372, in 1/300 inch from the top 350.
         Assert.True(PageHas(Page(p.PrintDocument1), Color.Blue, 450, 350 + 1899 - 1993376D / 5628372D * 1899))
+        ' Other sales alone: no sales to take the cost ratio of, the cost line lies flat at the bottom.
+        Fresh()
+        TypeActuals("615", "0", "0", "12686")
+        Assert.True(PageHas(Page(MyProject.Forms.frmPrintOut.PrintDocument1), Color.Blue, 1500, 350 + 1899))
     End Sub
 
     <Fact>
@@ -64,6 +68,10 @@ Public Class PrintWindowTests
         Dim drawn As Bitmap = Page(MyProject.Forms.frmPrintOut.PrintDocument2)
         Assert.True(PageHas(drawn, Color.Black, 400, 300 + 1500D * 2814186D / 3450807D))
         Assert.False(PageHas(drawn, Color.Black, 400, 1800))
+        ' The budget bar, below the actual one, is scaled from 1500 units by its own loss.
+        Dim sales As Decimal = CDec(MainWindow.Uc売上高計.txt予算.Text)
+        Dim loss As Decimal = -CDec(MainWindow.Uc営業利益.txt予算.Text)
+        Assert.True(PageHas(drawn, Color.Black, 400, 1973 + Math.Round(1500D * sales / (sales + loss))))
     End Sub
 
     <Fact>
