@@ -25,7 +25,7 @@ Partial Class 損益分岐点分析フォーム
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btn再描画 = New System.Windows.Forms.Button()
         Me.Label4 = New System.Windows.Forms.Label()
         Me.Label5 = New System.Windows.Forms.Label()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
@@ -93,14 +93,14 @@ Partial Class 損益分岐点分析フォーム
         Me.Label3.TabIndex = 12
         Me.Label3.Text = "予算"
         '
-        'Button1
+        'btn再描画
         '
-        Me.Button1.Location = New System.Drawing.Point(344, 518)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 50
-        Me.Button1.Text = "再描画"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btn再描画.Location = New System.Drawing.Point(344, 518)
+        Me.btn再描画.Name = "btn再描画"
+        Me.btn再描画.Size = New System.Drawing.Size(75, 23)
+        Me.btn再描画.TabIndex = 50
+        Me.btn再描画.Text = "再描画"
+        Me.btn再描画.UseVisualStyleBackColor = True
         '
         'Label4
         '
@@ -414,7 +414,7 @@ Partial Class 損益分岐点分析フォーム
         Me.Controls.Add(Me.Uc売上高計)
         Me.Controls.Add(Me.Uc薬剤料単価)
         Me.Controls.Add(Me.Uc技術料単価)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btn再描画)
         Me.Controls.Add(Me.Uc薬価差益率)
         Me.Controls.Add(Me.Uc薬剤料)
         Me.Controls.Add(Me.Uc技術料)
@@ -452,7 +452,7 @@ Partial Class 損益分岐点分析フォーム
     Friend WithEvents Uc技術料 As 損益分岐点分析.uc項目
     Friend WithEvents Uc薬剤料 As 損益分岐点分析.uc項目
     Friend WithEvents Uc薬価差益率 As 損益分岐点分析.uc項目
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btn再描画 As System.Windows.Forms.Button
     Friend WithEvents Uc技術料単価 As 損益分岐点分析.uc項目
     Friend WithEvents Uc薬剤料単価 As 損益分岐点分析.uc項目
     Friend WithEvents Uc売上高計 As 損益分岐点分析.uc項目

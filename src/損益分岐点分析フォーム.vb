@@ -281,7 +281,7 @@ Public Class 損益分岐点分析フォーム
 
     End Sub
 
-    Private Sub Uc薬剤売上高_実績Leave(sender As Object, e As EventArgs) Handles Uc売上高.実績Leave
+    Private Sub Uc売上高_実績Leave(sender As Object, e As EventArgs) Handles Uc売上高.実績Leave
         実績計算()
 
     End Sub
@@ -357,8 +357,8 @@ Public Class 損益分岐点分析フォーム
         If (e.KeyCode = Keys.Enter) Then
             ' Enter moves focus like Tab, and Shift+Enter moves backward. Any other modifier moves
             ' forward. KeyPreview on the form lets it see the key before the focused control.
-            Dim j As Boolean = e.Modifiers <> Keys.Shift
-            Me.SelectNextControl(Me.ActiveControl, j, True, True, True)
+            Dim forward As Boolean = e.Modifiers <> Keys.Shift
+            Me.SelectNextControl(Me.ActiveControl, forward, True, True, True)
             e.Handled = True
         End If
     End Sub
@@ -367,7 +367,7 @@ Public Class 損益分岐点分析フォーム
     ''' Actuals are computed before the budget because the budget ratios and differences read the
     ''' actual fields.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub btn再描画_Click(sender As Object, e As EventArgs) Handles btn再描画.Click
         実績計算()
         予算計算()
         損益分岐点図作成()
@@ -377,15 +377,10 @@ Public Class 損益分岐点分析フォーム
     End Sub
 
     Sub 損益分岐点図作成()
-        Dim Width As Integer = PictureBox1.Width - 1
-        Dim Height As Integer = PictureBox1.Height - 1
-
-        Dim W1 As Decimal  '損益分岐点売上高
-        Dim W2 As Decimal  '損益分岐点患者数
-        Dim W3 As Decimal  '利益率
-        Dim W4 As Decimal  '予算
-        Dim W5 As Decimal
-        Dim W6 As Decimal
+        Dim 損益分岐点売上高 As Decimal
+        Dim 損益分岐点患者数 As Decimal
+        Dim 予算損益分岐点売上高 As Decimal
+        Dim 予算損益分岐点患者数 As Decimal
         Try
 
 
@@ -393,21 +388,21 @@ Public Class 損益分岐点分析フォーム
             ' example, fixed costs of 2,000 and variable costs of 600 on total sales of 1,000 give
             ' 2,000 / 0.4 = 5,000. When variable costs equal total sales the divisor is zero, the
             ' Try block ends, and the earlier break-even figures stay on screen.
-            W1 = (CDec(Uc人件費.txt実績.Text) + CDec(Uc他固定費.txt実績.Text)) / (1 - (CDec(Uc変動費.txt実績.Text) / CDec(Uc売上高計.txt実績.Text)))
-            Uc損益分岐点売上.txt実績.Text = W1.ToString("#,##0")
+            損益分岐点売上高 = (CDec(Uc人件費.txt実績.Text) + CDec(Uc他固定費.txt実績.Text)) / (1 - (CDec(Uc変動費.txt実績.Text) / CDec(Uc売上高計.txt実績.Text)))
+            Uc損益分岐点売上.txt実績.Text = 損益分岐点売上高.ToString("#,##0")
 
-            W4 = (CDec(Uc人件費.txt予算.Text) + CDec(Uc他固定費.txt予算.Text)) / (1 - (CDec(Uc変動費.txt予算.Text) / CDec(Uc売上高計.txt予算.Text)))
-            Uc損益分岐点売上.txt予算.Text = W4.ToString("#,##0")
+            予算損益分岐点売上高 = (CDec(Uc人件費.txt予算.Text) + CDec(Uc他固定費.txt予算.Text)) / (1 - (CDec(Uc変動費.txt予算.Text) / CDec(Uc売上高計.txt予算.Text)))
+            Uc損益分岐点売上.txt予算.Text = 予算損益分岐点売上高.ToString("#,##0")
 
             ' Break-even count is fixed costs less other sales, divided by the unit price less the
             ' variable cost per count. For example, (3,000 - 200) / (10 - 1,200/300) = 2,800 / 6 =
             ' 466.67. Ceiling turns that into 467, because a partial count does not reach
             ' break-even.
-            W2 = (CDec(Uc人件費.txt実績.Text) + CDec(Uc他固定費.txt実績.Text) - CDec(Uc他売上.txt実績.Text)) / (CDec(Uc売上単価.txt実績.Text) - CDec(Uc変動費.txt実績.Text) / CDec(Uc患者数.txt実績.Text))
-            Uc損益分岐点患者数.txt実績.Text = System.Math.Ceiling(W2).ToString("#,##0")
+            損益分岐点患者数 = (CDec(Uc人件費.txt実績.Text) + CDec(Uc他固定費.txt実績.Text) - CDec(Uc他売上.txt実績.Text)) / (CDec(Uc売上単価.txt実績.Text) - CDec(Uc変動費.txt実績.Text) / CDec(Uc患者数.txt実績.Text))
+            Uc損益分岐点患者数.txt実績.Text = System.Math.Ceiling(損益分岐点患者数).ToString("#,##0")
 
-            W5 = (CDec(Uc人件費.txt予算.Text) + CDec(Uc他固定費.txt予算.Text) - CDec(Uc他売上.txt予算.Text)) / (CDec(Uc売上単価.txt予算.Text) - CDec(Uc変動費.txt予算.Text) / CDec(Uc患者数.txt予算.Text))
-            Uc損益分岐点患者数.txt予算.Text = System.Math.Ceiling(W5).ToString("#,##0")
+            予算損益分岐点患者数 = (CDec(Uc人件費.txt予算.Text) + CDec(Uc他固定費.txt予算.Text) - CDec(Uc他売上.txt予算.Text)) / (CDec(Uc売上単価.txt予算.Text) - CDec(Uc変動費.txt予算.Text) / CDec(Uc患者数.txt予算.Text))
+            Uc損益分岐点患者数.txt予算.Text = System.Math.Ceiling(予算損益分岐点患者数).ToString("#,##0")
 
         Catch ex As Exception
 
@@ -448,8 +443,8 @@ Public Class 損益分岐点分析フォーム
                 my予算Pen.DashStyle = Drawing2D.DashStyle.Dash
                 Dim myFont As System.Drawing.Font = New System.Drawing.Font("MS UI Gothic", 8)
                 Dim X0, Y0, X1, Y1 As Integer
-                Dim s As Decimal
-                Dim t As Decimal
+                Dim 予算変動費率 As Decimal
+                Dim 実績変動費率 As Decimal
 
                 '予算線
                 X0 = gLeft
@@ -469,11 +464,11 @@ Public Class 損益分岐点分析フォーム
                 X0 = gLeft
                 Y0 = row - ((CDec(Uc人件費.txt予算.Text) + CDec(Uc他固定費.txt予算.Text)) / gYMax * row)
                 X1 = gLeft + column
-                ' Y1 = Y0 - s * column treats one horizontal pixel as one vertical pixel of money.
-                ' That holds while the picture box is square: 430 × 430 gives 409 for both column and
-                ' row.
-                s = If(CDec(Uc売上高.txt予算.Text) = 0, 0, CDec(Uc変動費.txt予算.Text) / CDec(Uc売上高.txt予算.Text))
-                Y1 = Y0 - s * column
+                ' Y1 = Y0 - 予算変動費率 * column treats one horizontal pixel as one vertical pixel of
+                ' money. That holds while the picture box is square: 430 × 430 gives 409 for both column
+                ' and row.
+                予算変動費率 = If(CDec(Uc売上高.txt予算.Text) = 0, 0, CDec(Uc変動費.txt予算.Text) / CDec(Uc売上高.txt予算.Text))
+                Y1 = Y0 - 予算変動費率 * column
                 g.DrawLine(mypen2, X0, Y0, X1, Y1)   '変動費
 
                 X0 = gLeft + CDec(Uc売上高計.txt予算.Text) / gYMax * column
@@ -499,8 +494,8 @@ Public Class 損益分岐点分析フォーム
                 X0 = gLeft
                 Y0 = row - ((CDec(Uc人件費.txt実績.Text) + CDec(Uc他固定費.txt実績.Text)) / gYMax * row)
                 X1 = gLeft + column
-                t = If(CDec(Uc売上高.txt実績.Text) = 0, 0, CDec(Uc変動費.txt実績.Text) / CDec(Uc売上高.txt実績.Text))
-                Y1 = Y0 - t * column
+                実績変動費率 = If(CDec(Uc売上高.txt実績.Text) = 0, 0, CDec(Uc変動費.txt実績.Text) / CDec(Uc売上高.txt実績.Text))
+                Y1 = Y0 - 実績変動費率 * column
                 g.DrawLine(myPen, X0, Y0, X1, Y1)   '変動費
 
                 X0 = gLeft + CDec(Uc売上高計.txt実績.Text) / gYMax * column

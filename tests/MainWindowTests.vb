@@ -81,7 +81,7 @@ Public Class MainWindowTests
         f.Uc人件費.txt実績.Text = "1304961"
         f.Uc他固定費.txt実績.Text = "688415"
         Assert.Equal("0", f.Uc売上高計.txt実績.Text)
-        f.Button1.PerformClick()
+        f.btn再描画.PerformClick()
         Assert.Equal("2,801,500", f.Uc売上高計.txt実績.Text)
         Assert.Equal("2,801,325", f.Uc売上高計.txt予算.Text)
         ' Fixed costs of 1,993,376 on an axis of twice the sales.
