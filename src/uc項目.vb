@@ -125,7 +125,7 @@ Public Class uc項目
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub nud予算_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud予算.ValueChanged
+    Private Sub Raise予算Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles nud予算.ValueChanged
         RaiseEvent 予算Changed(sender, e)
     End Sub
 
