@@ -57,7 +57,7 @@ Public Class frmPrintOut
             Dim 塗りペン As New Pen(Color.Black, 5)
             Dim 実績ペン As New Pen(Color.Blue, 5)
             Dim 予算ペン As New Pen(Color.DeepPink, 2)
-            Dim 売上高 As New Pen(Color.BlueViolet, 7)
+            Dim 売上高ペン As New Pen(Color.BlueViolet, 7)
             Dim 線ペン As New Pen(Color.Black)
             Dim 線ペン2 As New Pen(Color.DeepPink)
             Dim Font As New Font("MS UI Gothic", 9)
@@ -117,7 +117,7 @@ Public Class frmPrintOut
             Y1 = Convert.ToInt32(PlotHeight - (CDec(損益分岐点分析フォーム.Uc他売上.txt実績.Text) / gYMax * PlotHeight) + gTop)
             X2 = Convert.ToInt32(gLeft + PlotWidth - (CDec(損益分岐点分析フォーム.Uc他売上.txt実績.Text) / gYMax * PlotHeight))
             Y2 = gTop
-            gr.DrawLine(売上高, X1, Y1, X2, Y2)
+            gr.DrawLine(売上高ペン, X1, Y1, X2, Y2)
             gr.DrawString("売上高", Font, Brushes.Black, X2 - 210, Y2 + 50)
             X1 = gLeft
             Y1 = Convert.ToInt32(PlotHeight - ((CDec(損益分岐点分析フォーム.Uc人件費.txt実績.Text) + CDec(損益分岐点分析フォーム.Uc他固定費.txt実績.Text)) / gYMax * PlotHeight) + gTop)
@@ -148,7 +148,7 @@ Public Class frmPrintOut
             塗りペン.Dispose()
             実績ペン.Dispose()
             予算ペン.Dispose()
-            売上高.Dispose()
+            売上高ペン.Dispose()
             線ペン.Dispose()
             線ペン2.Dispose()
             Font.Dispose()
@@ -160,8 +160,8 @@ Public Class frmPrintOut
 
     Private Sub btnプリンタ設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnプリンタ設定.Click
         Dim PrintDialog1 As New PrintDialog
-        Dim ＰrinterSettings1 As New Printing.PrinterSettings
-        PrintDialog1.PrinterSettings = ＰrinterSettings1
+        Dim PrinterSettings1 As New Printing.PrinterSettings
+        PrintDialog1.PrinterSettings = PrinterSettings1
         PrintDialog1.PrinterSettings.PrintRange = Printing.PrintRange.SomePages
         PrintDialog1.PrinterSettings.MaximumPage = 32767
         PrintDialog1.PrinterSettings.MinimumPage = 1
@@ -210,8 +210,7 @@ Public Class frmPrintOut
     Private Sub PrintDocument2_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
         Dim str As String
         Dim 枠ペン As New Pen(Color.Black, 3)
-        ' Math.Ceiling(10.5) makes this an 11-point font.
-        Dim ft As New Font("ＭＳ　ゴシック", Math.Ceiling(10.5))
+        Dim ft As New Font("ＭＳ　ゴシック", 11)
         Dim br As System.Drawing.Brush = Brushes.Black
 
         ' Assigning a Decimal to these Long variables rounds it to whole yen.
@@ -219,7 +218,6 @@ Public Class frmPrintOut
         Dim r, PTY, PTPM As Decimal
         Dim y As Integer = 300
         Dim X As Integer = 1500
-        Dim strFont As Font
         Dim gr As Graphics = e.Graphics
         gr.PageUnit = GraphicsUnit.Document
         Dim Font1 As New Font("ＭＳ　ゴシック", 14)
@@ -266,9 +264,8 @@ Public Class frmPrintOut
             ' The padding lines up figures by character count, which relies on ＭＳ ゴシック being
             ' fixed-pitch. The label and the percentage share one line.
             gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-            strFont = ft
             ' The #,### format prints no digits for zero, leaving only 円.
-            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
             str = "変動費"
 
@@ -286,8 +283,7 @@ Public Class frmPrintOut
             gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
             gr.DrawString(str, ft, br, LeftX + k2, LeftY)
             gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-            strFont = ft
-            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
             PP = YY - CDec(損益分岐点分析フォーム.Uc変動費.txt実績.Text)
             r = PP / YY * 100
             str = "荒 利"
@@ -302,8 +298,7 @@ Public Class frmPrintOut
             gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
             gr.DrawString(str, ft, br, LeftX + k2, LeftY)
             gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-            strFont = ft
-            gr.DrawString(String.Format("{0:#,###}円", PP).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+            gr.DrawString(String.Format("{0:#,###}円", PP).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
 
             str = "営業損益"
@@ -332,8 +327,7 @@ Public Class frmPrintOut
             gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
             gr.DrawString(str, ft, br, LeftX + k2 - 50, LeftY)
             gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-            strFont = ft
-            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
             str = "固定費"
             TM = CDec(損益分岐点分析フォーム.Uc人件費.txt実績.Text) + CDec(損益分岐点分析フォーム.Uc他固定費.txt実績.Text)
             r = TM / YY * 100
@@ -350,8 +344,7 @@ Public Class frmPrintOut
             gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
             gr.DrawString(str, ft, br, LeftX + k2, LeftY)
             gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-            strFont = ft
-            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
             str = "他固定費"
             TM = CDec(損益分岐点分析フォーム.Uc他固定費.txt実績.Text)
@@ -367,8 +360,7 @@ Public Class frmPrintOut
 
             gr.DrawString(str, ft, br, LeftX + k2, LeftY)
             gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-            strFont = ft
-            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
             str = "人件費"
             TM = CDec(損益分岐点分析フォーム.Uc人件費.txt実績.Text)
@@ -382,8 +374,7 @@ Public Class frmPrintOut
             gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
             gr.DrawString(str, ft, br, LeftX + k2, LeftY)
             gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-            strFont = ft
-            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
             str = "純利益"
             TM = CDec(損益分岐点分析フォーム.Uc営業利益.txt実績.Text)
@@ -403,8 +394,7 @@ Public Class frmPrintOut
             gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
             gr.DrawString(str, ft, br, LeftX + k2, LeftY)
             gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-            strFont = ft
-            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+            gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
             ' The budget section starts below the actual one. With y = 300 and X = 1500 it begins
             ' at 2250, and its headings at 2100.
@@ -441,8 +431,7 @@ Public Class frmPrintOut
                 r = TM / YY * 100
                 gr.DrawString(str, ft, br, LeftX + k2, LeftY)
                 gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-                strFont = ft
-                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
                 str = "変動費"
 
@@ -458,8 +447,7 @@ Public Class frmPrintOut
                 gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
                 gr.DrawString(str, ft, br, LeftX + k2, LeftY)
                 gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-                strFont = ft
-                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
                 PP = YY - CDec(損益分岐点分析フォーム.Uc変動費.txt予算.Text)
                 r = PP / YY * 100
                 str = "荒 利"
@@ -472,8 +460,7 @@ Public Class frmPrintOut
                 gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
                 gr.DrawString(str, ft, br, LeftX + k2, LeftY)
                 gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-                strFont = ft
-                gr.DrawString(String.Format("{0:#,###}円", PP).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+                gr.DrawString(String.Format("{0:#,###}円", PP).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
                 str = "営業損益"
 
@@ -498,8 +485,7 @@ Public Class frmPrintOut
                 gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
                 gr.DrawString(str, ft, br, LeftX + k2 - 50, LeftY)
                 gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-                strFont = ft
-                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
                 str = "固定費"
                 TM = CDec(損益分岐点分析フォーム.Uc人件費.txt予算.Text) + CDec(損益分岐点分析フォーム.Uc他固定費.txt予算.Text)
                 r = TM / YY * 100
@@ -513,8 +499,7 @@ Public Class frmPrintOut
                 gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
                 gr.DrawString(str, ft, br, LeftX + k2, LeftY)
                 gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-                strFont = ft
-                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
                 str = "他固定費"
                 TM = CDec(損益分岐点分析フォーム.Uc他固定費.txt予算.Text)
@@ -529,8 +514,7 @@ Public Class frmPrintOut
                 gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
                 gr.DrawString(str, ft, br, LeftX + k2, LeftY)
                 gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-                strFont = ft
-                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
                 str = "人件費"
                 TM = CDec(損益分岐点分析フォーム.Uc人件費.txt予算.Text)
@@ -544,8 +528,7 @@ Public Class frmPrintOut
                 gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
                 gr.DrawString(str, ft, br, LeftX + k2, LeftY)
                 gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-                strFont = ft
-                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
                 str = "純利益"
                 TM = CDec(損益分岐点分析フォーム.Uc営業利益.txt予算.Text)
@@ -565,8 +548,7 @@ Public Class frmPrintOut
                 gr.DrawRectangle(枠ペン, UpperLeftX, UpperLeftY, Height, Width)
                 gr.DrawString(str, ft, br, LeftX + k2, LeftY)
                 gr.DrawString(String.Format("{0:0.0}%", r).PadLeft(23), ft, br, LeftX, LeftY)
-                strFont = ft
-                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), strFont, br, LeftX, LeftY + k1)
+                gr.DrawString(String.Format("{0:#,###}円", TM).PadLeft(16), ft, br, LeftX, LeftY + k1)
 
             End If
         End If
