@@ -1,6 +1,6 @@
 Imports 損益分岐点分析.My
 
-''' <summary>Jobs 1–10: the main window, its rows and the rules they rest on.</summary>
+''' <summary>The main window, its rows and the rules they rest on.</summary>
 Public Class MainWindowTests
     <Fact>
     Public Sub StartOpensTheDefaultMainWindowWithItsRowsSetUp()

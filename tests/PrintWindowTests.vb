@@ -1,7 +1,7 @@
 Imports System.IO
 Imports 損益分岐点分析.My
 
-''' <summary>Jobs 11–15: the print window, its two previews and the printer setting.</summary>
+''' <summary>The print window, its two previews and the printer setting.</summary>
 Public Class PrintWindowTests
     <Fact>
     Public Sub PrintWindowOpensWithPlaceholdersAndClosesItself()

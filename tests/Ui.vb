@@ -34,7 +34,7 @@ Module Ui
         TypeIn({f.Uc患者数, f.Uc技術料, f.Uc薬剤料, f.Uc他売上, f.Uc変動費, f.Uc人件費, f.Uc他固定費, f.Uc営業日数}, figures)
     End Sub
 
-    ''' <summary>The figures of the issue's example, an operating loss.</summary>
+    ''' <summary>Example figures with an operating loss.</summary>
     Sub TypeExample()
         TypeActuals("615", "1168440", "1633060", "12686", "1457431", "1304961", "688415", "20")
     End Sub
